@@ -1,4 +1,21 @@
 Namespace Definitions
+
+    ''' <summary>
+    ''' A job: the owner of tasks and triggers, which point back to it through JobId. Like
+    ''' TaskClass and TriggerClass, a new job gets a fresh GUID string as its Id.
+    ''' </summary>
+    <Serializable()> _
+    Public Class JobClass
+        Private strId As String = System.Guid.NewGuid.ToString
+        Public Property Id() As String
+            Get
+                Return strId
+            End Get
+            Set(ByVal Value As String)
+                strId = Value
+            End Set
+        End Property
+    End Class
     
     ''' <summary>
     ''' Marks one task of one job as active or not. Unlike TaskStatsClass, Active starts False here.

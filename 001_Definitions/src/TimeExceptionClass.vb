@@ -1,0 +1,7 @@
+Namespace Definitions
+''' <summary>
+''' A MessageClass payload. Nothing here reads a member of it, so it carries none.
+''' </summary>
+<Serializable()> Public Class TimeExceptionClass
+End Class
+End Namespace
