@@ -102,7 +102,7 @@ Public Class Functions
     ''' </summary>
     Public Function ConvertWord(ByVal strWord As String, ByVal enc As System.Text.Encoding) As String
         Dim bt As Byte
-        Dim b() As Byte = utf8encoding.Convert(utf8encoding, enc, enc.GetBytes(strWord))
+        Dim b() As Byte = utf8encoding.Convert(utf8encoding, enc, utf8encoding.GetBytes(strWord))
         Dim strReturn As String = String.Empty
         For Each bt In b
             strReturn += ChrW(bt)
