@@ -5,6 +5,7 @@ Imports Xunit
 ''' <summary>
 ''' Jobs 15 to 19 of the translation component, on a small project written to a temporary
 ''' StartupPath: English (Id 1, the default), Svenska (Id 2) and a right-to-left language (Id 3).
+''' English and Svenska are stored in code page 28591, as the project file declares.
 ''' </summary>
 Public Class BabelTests
 
@@ -16,21 +17,21 @@ Public Class BabelTests
         Directory.CreateDirectory(dir)
         File.WriteAllText(Path.Combine(dir, "project.xml"),
             "<Project><Name>Demo</Name><DefaultLanguageId>1</DefaultLanguageId>" &
-            "<AvailLang Id=""1"" LongName=""English"" CodePage=""65001"" LeftToRight=""true""><FileName>en.xml</FileName></AvailLang>" &
-            "<AvailLang Id=""2"" LongName=""Svenska"" CodePage=""65001"" LeftToRight=""true""><FileName>sv.xml</FileName></AvailLang>" &
+            "<AvailLang Id=""1"" LongName=""English"" CodePage=""28591"" LeftToRight=""true""><FileName>en.xml</FileName></AvailLang>" &
+            "<AvailLang Id=""2"" LongName=""Svenska"" CodePage=""28591"" LeftToRight=""true""><FileName>sv.xml</FileName></AvailLang>" &
             "<AvailLang Id=""3"" LongName=""Rtl"" CodePage=""65001"" LeftToRight=""false""><FileName>rtl.xml</FileName></AvailLang></Project>")
-        WriteLanguage(dir, "en.xml", 1, True, "hello", "Hello", "bye", "Goodbye", "settings", "Settings")
-        WriteLanguage(dir, "sv.xml", 2, True, "hello", "Hej")
-        WriteLanguage(dir, "rtl.xml", 3, False, "hello", "Marhaba")
+        WriteLanguage(dir, "en.xml", 1, 28591, True, "hello", "Hello", "bye", "Goodbye", "settings", "Settings", "cafe", "Café")
+        WriteLanguage(dir, "sv.xml", 2, 28591, True, "hello", "Hej", "close", "Stäng")
+        WriteLanguage(dir, "rtl.xml", 3, 65001, False, "hello", "Marhaba")
         f.LoadProject("project.xml")
     End Sub
 
-    Private Shared Sub WriteLanguage(ByVal dir As String, ByVal name As String, ByVal id As Integer, ByVal leftToRight As Boolean, ByVal ParamArray tagsAndWords() As String)
-        Dim xml As String = "<Language Id=""" & id & """ CodePage=""65001"" LeftToRight=""" & leftToRight.ToString().ToLower() & """>"
+    Private Shared Sub WriteLanguage(ByVal dir As String, ByVal name As String, ByVal id As Integer, ByVal codePage As Integer, ByVal leftToRight As Boolean, ByVal ParamArray tagsAndWords() As String)
+        Dim xml As String = "<Language Id=""" & id & """ CodePage=""" & codePage & """ LeftToRight=""" & leftToRight.ToString().ToLower() & """>"
         For i As Integer = 0 To tagsAndWords.Length - 1 Step 2
             xml &= "<Words Tag=""" & tagsAndWords(i) & """><a>" & tagsAndWords(i + 1) & "</a></Words>"
         Next
-        File.WriteAllText(Path.Combine(dir, name), xml & "</Language>")
+        File.WriteAllText(Path.Combine(dir, name), xml & "</Language>", System.Text.Encoding.GetEncoding(codePage))
     End Sub
 
     <Fact()> Public Sub LoadProjectReadsLanguagesAndDefault()
@@ -45,6 +46,8 @@ Public Class BabelTests
         f.LoadLanguages(2)
         Assert.Equal("Hej", f.GetWord("hello"))
         Assert.Equal("Goodbye", f.GetWord("bye"))
+        Assert.Equal("Stäng", f.GetWord("close"))
+        Assert.Equal("Café", f.GetWord("cafe"))
         Assert.Equal("unknown", f.GetWord("unknown"))
         Assert.Equal("Set..", f.GetWord("settings", 3))
         Assert.Equal("Hej", f.GetWord("hello", 3))

@@ -154,6 +154,10 @@ Public Class DefinitionsTests
         Assert.Equal(New Date(2020, 1, 2), c.TimeOutTime)
         Assert.NotSame(t.TEvent, c.TEvent)
         Assert.NotSame(t.TEvent.ServiceEvent, c.TEvent.ServiceEvent)
+        c.TEvent.ServiceEvent.ServiceStatusArray.Add(ServiceProcess.ServiceControllerStatus.Stopped)
+        c.TEvent.FileEvent.ChangeTypes.Add(WatcherChangeTypes.Created)
+        Assert.Empty(t.TEvent.ServiceEvent.ServiceStatusArray)
+        Assert.Empty(t.TEvent.FileEvent.ChangeTypes)
         Assert.True(c.TTime.Hours(5))
         Assert.False(t.TTime.Hours(6))
         Assert.Equal(0, t.TTime.Years(0))
@@ -226,7 +230,7 @@ Public Class DefinitionsTests
     End Sub
 
     <Fact()> Public Sub UsersGetDefaultPermissionsAndStatsCopy()
-        Dim u As New SecUserClass
+        Dim u As New SecUserClass With {.Active = False}
         Assert.Equal(SecSettingClass.SecSettingT.Yes, u.Sec.Jobs.Execute)
         Assert.Equal(SecSettingClass.SecSettingT.NAYes, u.Sec.NetworkCredentials.Read)
         Assert.Equal(SecSettingClass.SecSettingT.NaNo, u.Sec.Log.Edit)
@@ -234,12 +238,14 @@ Public Class DefinitionsTests
         Dim c As SecUserClass = u.CloneType()
         Assert.Equal(u.Id, c.Id)
         Assert.Same(u.Sec, c.Sec)
+        Assert.False(c.Active)
 
-        Dim js As New JobStatsClass With {.JobId = "j", .Active = False, .NoExecutes = 5, .ExecutionTime = 2.5, .DateCreated = New Date(2021, 3, 4)}
+        Dim js As New JobStatsClass With {.JobId = "j", .Active = False, .NoExecutes = 5, .ExecutionTime = 2.5, .DateCreated = New Date(2021, 3, 4),
+            .ExitCode = 3, .Status = JobStatsClass.StatusT.Running}
         Dim jc As JobStatsClass = js.CloneType()
         Assert.NotSame(js, jc)
-        Assert.Equal(New Object() {"j", False, 5L, 2.5, New Date(2021, 3, 4)},
-                     New Object() {jc.JobId, jc.Active, jc.NoExecutes, jc.ExecutionTime, jc.DateCreated})
+        Assert.Equal(New Object() {"j", False, 5L, 2.5, New Date(2021, 3, 4), 3, JobStatsClass.StatusT.Running},
+                     New Object() {jc.JobId, jc.Active, jc.NoExecutes, jc.ExecutionTime, jc.DateCreated, jc.ExitCode, jc.Status})
     End Sub
 
     <Fact()> Public Sub TaskProcessInitRecordsTheRunningTask()
@@ -296,6 +302,7 @@ Public Class DefinitionsTests
         Dim ds As New DSConditions
         Dim col As DSConditions.ConditionCollectionsRow = ds.ConditionCollections.AddConditionCollectionsRow("c1", "Set 1")
         ds.Conditions.AddConditionsRow("k1", col, "file")
+        ds.Conditions.AddConditionsRow("k2", col, "folder")
         ds.ConditionCollections.AddConditionCollectionsRow("c2", "Set 2")
         Assert.Same(col, ds.ConditionCollections.FindById("c1"))
         Assert.Equal("c1", ds.Conditions.FindById("k1").CollectionId)
@@ -306,6 +313,7 @@ Public Class DefinitionsTests
         back.ReadXml(New StringReader(w.ToString()))
         Assert.Equal("Set 1", back.ConditionCollections.FindById("c1").Name)
         Assert.Equal("file", back.Conditions.FindById("k1").ConditionTypeImage)
+        Assert.Equal(2, back.ConditionCollections.FindById("c1").GetConditionsRows().Length)
         col.Delete()
         Assert.Equal(0, ds.Conditions.Count)
 

@@ -610,7 +610,7 @@ Public Class DSConditions
             Me.Constraints.Add(New Global.System.Data.UniqueConstraint("Constraint2", New Global.System.Data.DataColumn() {Me.columnCollectionId}, false))
             Me.columnId.AllowDBNull = false
             Me.columnId.Unique = true
-            Me.columnCollectionId.Unique = true
+            Me.columnCollectionId.Unique = false
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _

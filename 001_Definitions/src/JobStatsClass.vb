@@ -155,6 +155,8 @@ Namespace Definitions
             .ExecutionTime = Me.ExecutionTime
             .JobId = Me.JobId
             .NoExecutes = Me.NoExecutes
+            .ExitCode = Me.ExitCode
+            .Status = Me.Status
         End With
         Return iCloneX
     End Function

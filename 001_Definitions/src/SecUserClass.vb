@@ -110,6 +110,7 @@ Namespace Definitions
             .UserName = Me.UserName
             .PassWord = Me.PassWord
             .Sec = Me.Sec
+            .Active = Me.Active
         End With
         Return iCloneX
     End Function

@@ -289,11 +289,13 @@ Namespace Definitions
             End Set
         End Property
         ''' <summary>
-        ''' This is a shallow copy, so the NotifyFilters and ChangeTypes lists are the same objects
-        ''' in both.
+        ''' A memberwise copy that then gets NotifyFilters and ChangeTypes lists of its own.
         ''' </summary>
         Public Function CloneType() As FileEventClass
-            Return MemberwiseClone()
+            Dim copy As FileEventClass = MemberwiseClone()
+            copy.NotifyFilters = NotifyFilters.Clone
+            copy.ChangeTypes = ChangeTypes.Clone
+            Return copy
         End Function
     End Class
     ''' <summary>
@@ -498,9 +500,8 @@ Namespace Definitions
             newServicenEvent.Machine = Machine
             newServicenEvent.NetworkCredential = NetworkCredential
             newServicenEvent.ServiceName = ServiceName
-            ' Assigns the list reference, so the copy and the original hold the same
-            ' ServiceStatusArray.
-            newServicenEvent.ServiceStatusArray = ServiceStatusArray
+            ' The copy gets a list of its own; the elements are enum values.
+            newServicenEvent.ServiceStatusArray = ServiceStatusArray.Clone
             Return newServicenEvent
         End Function
     End Class

@@ -42,8 +42,11 @@ Public Class Functions
     Public Function LoadProject(ByVal strFileName As String) As Project
         Dim str As New StreamReader(StartupPath + "\lang\" + strFileName)
         Dim x As XmlSerializer = New XmlSerializer(ActiveProject.GetType)
-        ActiveProject = DirectCast(x.Deserialize(str), Project)
-        str.Close()
+        Try
+            ActiveProject = DirectCast(x.Deserialize(str), Project)
+        Finally
+            str.Close()
+        End Try
         Return ActiveProject
     End Function
     ''' <summary>
@@ -74,7 +77,7 @@ Public Class Functions
         ' The list is emptied before reading. If deserializing fails, the old object is kept with
         ' no words, so lookups fall back to the default language.
         PrimaryLanguage.Words.Clear()
-        Dim str2 As New StreamReader(StartupPath + "\lang\" + l.FileName)
+        Dim str2 As New StreamReader(StartupPath + "\lang\" + l.FileName, encoding)
         Dim x As XmlSerializer = New XmlSerializer(PrimaryLanguage.GetType)
         Try
             PrimaryLanguage = DirectCast(x.Deserialize(str2), Language)
@@ -110,7 +113,7 @@ Public Class Functions
         Return strReturn
     End Function
     ''' <summary>
-    ''' This has no Try, unlike the primary load, so a bad default-language file throws to the
+    ''' This has no Catch, unlike the primary load, so a bad default-language file throws to the
     ''' caller of LoadLanguages.
     ''' </summary>
     Private Sub LoadSecondaryLanguageXML(ByVal l As Lang)
@@ -120,10 +123,13 @@ Public Class Functions
             encoding = System.Text.Encoding.GetEncoding(l.CodePage)
         End If
         SecondaryLanguage.Words.Clear()
-        Dim str2 As New StreamReader(StartupPath + "\lang\" + l.FileName)
+        Dim str2 As New StreamReader(StartupPath + "\lang\" + l.FileName, encoding)
         Dim x As XmlSerializer = New XmlSerializer(PrimaryLanguage.GetType)
-        SecondaryLanguage = DirectCast(x.Deserialize(str2), Language)
-        str2.Close()
+        Try
+            SecondaryLanguage = DirectCast(x.Deserialize(str2), Language)
+        Finally
+            str2.Close()
+        End Try
 
     End Sub
     ''' <summary>
