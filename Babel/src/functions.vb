@@ -56,7 +56,7 @@ Public Class Functions
     ''' </summary>
     Public Sub LoadLanguages(ByVal intPrimaryLanguageId As Int32)
         Dim intX As Int32
-        Dim lng As New Lang
+        Dim lng As Lang
         For intX = 0 To ActiveProject.AvailLang.Count - 1
             lng = DirectCast(ActiveProject.AvailLang.Item(intX), Lang)
             If lng.Id = intPrimaryLanguageId Then

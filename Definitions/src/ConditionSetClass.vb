@@ -69,7 +69,7 @@ Namespace Definitions
 	''' Clones this ConditionSet to a new instance
 	''' </summary>
 	Public Function CloneType() As ConditionSetClass
-		Dim NewCSC As New ConditionSetClass
+		Dim NewCSC As ConditionSetClass
 
 		' The copy keeps this set's Id and shares the four action objects with it. Only Conditions
 		' is replaced with a fresh list below.

@@ -495,14 +495,14 @@ Namespace Definitions
             Return Clone()
         End Function
         Public Function Clone() As Object Implements System.ICloneable.Clone
-            Dim newServicenEvent As New ServiceEventClass
-            newServicenEvent.Interval = Interval
-            newServicenEvent.Machine = Machine
-            newServicenEvent.NetworkCredential = NetworkCredential
-            newServicenEvent.ServiceName = ServiceName
+            Dim newServiceEvent As New ServiceEventClass
+            newServiceEvent.Interval = Interval
+            newServiceEvent.Machine = Machine
+            newServiceEvent.NetworkCredential = NetworkCredential
+            newServiceEvent.ServiceName = ServiceName
             ' The copy gets a list of its own; the elements are enum values.
-            newServicenEvent.ServiceStatusArray = ServiceStatusArray.Clone
-            Return newServicenEvent
+            newServiceEvent.ServiceStatusArray = ServiceStatusArray.Clone
+            Return newServiceEvent
         End Function
     End Class
 End Namespace
